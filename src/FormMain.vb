@@ -32,6 +32,26 @@ Friend Class FormMain
         txtDoneCommands.Text = "0"
     End Sub
 
+    Private Sub timerSched_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
+        ' Each tick starts the next client with the window's settings.
+        x(i) = New Tester()
+        x(i).Instance = i
+        x(i).ConnectString = "Data Source=" & txtServer.Text & ";Initial Catalog=" & txtDatabase.Text & ";User ID=" & txtUserID.Text & ";Password=" & txtPassword.Text
+        x(i).WaitInterval = Convert.ToInt32(txtInterval.Text)
+        x(i).CommandFile = txtCommandFile.Text
+        x(i).LogFile = txtLogFile.Text
+        x(i).DBconnection = txtDBconn
+        x(i).RunningInstances = txtRunningInstances
+        x(i).DoneCommands = txtDoneCommands
+        x(i).Worker = New System.Threading.Thread(AddressOf x(i).StartTester)
+        x(i).Worker.Start()
+        i = i + 1
+        ' The last slot of x stays empty: "Client instances" clients are started, then the timer stops.
+        If i >= UBound(x) Then
+            timerSched.Enabled = False
+        End If
+    End Sub
+
     Private Sub txtInterval_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInterval.Validating
         If Not IsNumeric(txtInterval.Text) Then
             ' Cancelling keeps focus in the box until its text is numeric.
