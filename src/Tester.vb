@@ -37,8 +37,10 @@ Friend Class Tester
         Dim StartTime As DateTime
 
         Try
-            ' Clear log file
-            ClearLog()
+            ' The first client clears the log file, so the log holds the header once and every row of the run
+            If Instance = 0 Then
+                ClearLog()
+            End If
 
             ' Increment running instances count
             myMutex.WaitOne()
