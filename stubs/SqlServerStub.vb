@@ -45,7 +45,7 @@ Module SqlServerStub
                     Case &H10
                         db = Login(stream, message)
                     Case &H1
-                        Execute(stream, db, Encoding.Unicode.GetString(message, BitConverter.ToInt32(message, 0), message.Length - BitConverter.ToInt32(message, 0)))
+                        Execute(stream, db, message)
                 End Select
                 message = ReadMessage(stream, type)
             End While
@@ -140,7 +140,10 @@ Module SqlServerStub
         Return Encoding.Unicode.GetString(bytes)
     End Function
 
-    Private Sub Execute(ByVal stream As Stream, ByVal db As SqliteConnection, ByVal sql As String)
+    ' SQL batch: ALL_HEADERS (its first 4 bytes give its length), then the SQL text in UTF-16.
+    Private Sub Execute(ByVal stream As Stream, ByVal db As SqliteConnection, ByVal message As Byte())
+        Dim headers As Integer = BitConverter.ToInt32(message, 0)
+        Dim sql As String = Encoding.Unicode.GetString(message, headers, message.Length - headers)
         Dim reply As New BinaryWriter(New MemoryStream(), Encoding.Unicode)
         Try
             Dim rows As Integer

@@ -13,8 +13,8 @@ Public Class FormMainTests
     Private ReadOnly Form As FormMain
     Private ReadOnly CommandFile As String
     Private ReadOnly LogFile As String
-    ' The text of each message box that WatchBoxes closed.
-    Private ReadOnly Boxes As New List(Of String)
+    ' Each message box that WatchBoxes closed, with its text.
+    Private ReadOnly Boxes As New Dictionary(Of Form, String)
     Private ReadOnly BoxTimer As New Timer With {.Interval = 100}
 
     Public Sub New(ByVal server As StubServer)
@@ -51,9 +51,8 @@ Public Class FormMainTests
         AddHandler BoxTimer.Tick,
             Sub()
                 For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If box.Text = title AndAlso box.Visible AndAlso Not Boxes.Contains(box.GetHashCode().ToString()) Then
-                        Boxes.Add(box.GetHashCode().ToString())
-                        Boxes.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                    If box.Text = title AndAlso Not Boxes.ContainsKey(box) Then
+                        Boxes(box) = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
                         box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
                     End If
                 Next
@@ -96,8 +95,8 @@ Public Class FormMainTests
         Form.txtInstances.Text = "1"
         WatchBoxes("ERROR")
         Form.cmdStart.PerformClick()
-        Assert.True(Pump(Function() Boxes.Count = 2 AndAlso Form.txtRunningInstances.Text = "0" AndAlso Not Form.timerSched.Enabled))
-        Assert.Contains("Login failed for user 'sa'.", Boxes(1))
+        Assert.True(Pump(Function() Boxes.Count = 1 AndAlso Form.txtRunningInstances.Text = "0" AndAlso Not Form.timerSched.Enabled))
+        Assert.Contains("Login failed for user 'sa'.", Boxes.Values.Single())
         Assert.Equal("False", Form.txtDBconn.Text)
         Assert.Equal("0", Form.txtDoneCommands.Text)
     End Sub
@@ -134,7 +133,7 @@ Public Class FormMainTests
         Form.txtRunningInstances.Text = "1"
         WatchBoxes("WAIT")
         Form.Close()
-        Assert.Equal(2, Boxes.Count)
+        Assert.Equal(1, Boxes.Count)
         Assert.True(Form.Visible)
         Form.txtRunningInstances.Text = "0"
         Form.Close()
@@ -145,8 +144,8 @@ Public Class FormMainTests
     Public Sub HelpShowsTheThreeLinesOfAdvice()
         WatchBoxes("HELP")
         Form.cmdHelp.PerformClick()
-        Assert.Equal(2, Boxes.Count)
-        Assert.Equal(3, Boxes(1).Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries).Length)
-        Assert.Contains("set Client Instances to 1", Boxes(1))
+        Assert.Equal(1, Boxes.Count)
+        Assert.Equal(3, Boxes.Values.Single().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries).Length)
+        Assert.Contains("set Client Instances to 1", Boxes.Values.Single())
     End Sub
 End Class
