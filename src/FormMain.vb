@@ -33,7 +33,11 @@ Friend Class FormMain
     End Sub
 
     Private Sub timerSched_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
-        ' Each tick starts the next client with the window's settings.
+        ' Each tick starts the next client with the window's settings; a tick that was queued before the
+        ' timer stopped starts none.
+        If Not timerSched.Enabled Then
+            Exit Sub
+        End If
         x(i) = New Tester()
         x(i).Instance = i
         x(i).ConnectString = "Data Source=" & txtServer.Text & ";Initial Catalog=" & txtDatabase.Text & ";User ID=" & txtUserID.Text & ";Password=" & txtPassword.Text

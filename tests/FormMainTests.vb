@@ -89,6 +89,18 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub TicksQueuedBeforeTheTimerStopsStartNoExtraClient()
+        File.WriteAllLines(CommandFile, {"SELECT 1"})
+        Form.txtInstances.Text = "5"
+        Form.txtClientShift.Text = "1"
+        Form.cmdStart.PerformClick()
+        ' More ticks than clients queue while this thread sleeps.
+        Threading.Thread.Sleep(100)
+        Assert.True(Pump(Function() Not Form.timerSched.Enabled AndAlso Form.txtRunningInstances.Text = "0"))
+        Assert.Equal("5", Form.txtDoneCommands.Text)
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordShowsLoginFailedAndCountsTheClientOut()
         File.WriteAllLines(CommandFile, {"SELECT 1"})
         Form.txtPassword.Text = "wrong"
