@@ -66,7 +66,10 @@ Friend Class Tester
             ' failure goes to the Catch before DBconnection shows True.
             DBcnx.Close()
 
+            ' The status boxes are written under the shared mutex only, so clients never write one at once.
+            myMutex.WaitOne()
             DBconnection.Text = "True"
+            myMutex.ReleaseMutex()
 
             ' Go!
             While CurrentCommand < CommandFileLen
@@ -104,10 +107,10 @@ Friend Class Tester
                 MessageBox.Show(ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Finally
-            ' Decrement running instances count
-            SyncLock RunningInstances
-                RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) - 1)
-            End SyncLock
+            ' Decrement running instances count, under the same mutex as the increment
+            myMutex.WaitOne()
+            RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) - 1)
+            myMutex.ReleaseMutex()
             System.Windows.Forms.Application.DoEvents()
         End Try
     End Sub
