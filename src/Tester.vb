@@ -107,6 +107,10 @@ Friend Class Tester
                 MessageBox.Show(ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Finally
+            ' A command that failed skipped the Close in the loop
+            If IsNothing(DBcnx) = False Then
+                DBcnx.Close()
+            End If
             ' Decrement running instances count, under the same mutex as the increment
             myMutex.WaitOne()
             RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) - 1)

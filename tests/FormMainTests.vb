@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Net.NetworkInformation
 Imports System.Reflection
 Imports Microsoft.Data.Sqlite
 Imports Xunit
@@ -111,6 +112,19 @@ Public Class FormMainTests
         Assert.Contains("Login failed for user 'sa'.", Boxes.Values.Single())
         Assert.Equal("False", Form.txtDBconn.Text)
         Assert.Equal("0", Form.txtDoneCommands.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AFailingCommandShowsItsErrorAndClosesTheConnection()
+        File.WriteAllLines(CommandFile, {"SELECT * FROM Missing"})
+        Form.txtInstances.Text = "1"
+        WatchBoxes("ERROR")
+        Form.cmdStart.PerformClick()
+        Assert.True(Pump(Function() Boxes.Count = 1 AndAlso Form.txtRunningInstances.Text = "0" AndAlso Not Form.timerSched.Enabled))
+        Assert.Contains("no such table: Missing", Boxes.Values.Single())
+        ' A closed connection went back to the pool, and clearing the pool ends it.
+        SqlClient.SqlConnection.ClearAllPools()
+        Assert.True(Pump(Function() Not IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpConnections().Any(Function(tcp) tcp.RemoteEndPoint.Port = Server.Port AndAlso tcp.State = TcpState.Established)))
     End Sub
 
     <Fact>
