@@ -136,9 +136,8 @@ Friend Class Tester
     End Sub
 
     ''' <summary>
-    ''' Called twice: the first pass with Read False only counts non-comment lines, and the second
-    ''' fills the array sized by that count, so the file must not change in between. Blank lines are
-    ''' counted as commands.
+    ''' Called twice: the first pass with Read False only counts non-comment, non-blank lines, and
+    ''' the second fills the array sized by that count, so the file must not change in between.
     ''' </summary>
     Private Function ScanCommandFile(ByVal Filename As String, ByVal Read As Boolean) As Integer
 
@@ -152,8 +151,8 @@ Friend Class Tester
         data = File.OpenText(Filename)
         line = data.ReadLine()
         While IsNothing(line) = False
-            ' a line starting with "--" is a comment
-            If line.StartsWith("--") = False Then
+            ' a line starting with "--" is a comment; a blank line holds no command
+            If line.StartsWith("--") = False And line.Trim().Length > 0 Then
                 If Read = True Then
                     CommandFileContent(read_len) = line
                 End If

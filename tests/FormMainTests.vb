@@ -72,7 +72,7 @@ Public Class FormMainTests
 
     <Fact>
     Public Sub StartRunsEachClientAndLogsEachCommand()
-        File.WriteAllLines(CommandFile, {"-- a comment line", "CREATE TABLE IF NOT EXISTS Runs (Client INTEGER)", "INSERT INTO Runs VALUES (1)", "UPDATE Runs SET Client = 2 WHERE Client = 1"})
+        File.WriteAllLines(CommandFile, {"-- a comment line", "CREATE TABLE IF NOT EXISTS Runs (Client INTEGER)", "", "INSERT INTO Runs VALUES (1)", "UPDATE Runs SET Client = 2 WHERE Client = 1"})
         Form.txtInstances.Text = "3"
         Form.cmdStart.PerformClick()
         Assert.True(Pump(Function() Form.txtDoneCommands.Text = "9" AndAlso Form.txtRunningInstances.Text = "0"))
