@@ -57,19 +57,22 @@ Friend Class FormMain
     End Sub
 
     Private Sub txtInterval_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInterval.Validating
-        If Not IsNumeric(txtInterval.Text) Then
-            ' Cancelling keeps focus in the box until its text is numeric.
+        Dim Wait As Integer
+        If Not Integer.TryParse(txtInterval.Text, Wait) OrElse Wait < 0 Then
+            ' Cancelling keeps focus in the box until it holds a whole number that Start can use.
             e.Cancel = True
         End If
 
     End Sub
     Private Sub txtClientShift_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtClientShift.Validating
-        If Not IsNumeric(txtClientShift.Text) Then
+        Dim Shift As Integer
+        If Not Integer.TryParse(txtClientShift.Text, Shift) OrElse Shift <= 0 Then
             e.Cancel = True
         End If
     End Sub
     Private Sub txtInstances_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtInstances.Validating
-        If Not IsNumeric(txtInstances.Text) Then
+        Dim Count As Integer
+        If Not Integer.TryParse(txtInstances.Text, Count) OrElse Count < 0 Then
             e.Cancel = True
         End If
     End Sub
