@@ -61,6 +61,16 @@ Public Class FormMainTests
         BoxTimer.Start()
     End Sub
 
+    ' Runs one client of these commands until it has shown its ERROR box and ended; returns the box's text.
+    Private Function RunOneClientToItsError(ByVal ParamArray commands As String()) As String
+        File.WriteAllLines(CommandFile, commands)
+        Form.txtInstances.Text = "1"
+        WatchBoxes("ERROR")
+        Form.cmdStart.PerformClick()
+        Assert.True(Pump(Function() Boxes.Count = 1 AndAlso Form.txtRunningInstances.Text = "0" AndAlso Not Form.timerSched.Enabled))
+        Return Boxes.Values.Single()
+    End Function
+
     <Fact>
     Public Sub OpensWithTitleIconAndStartEnabled()
         Assert.Equal("STSS - Stress Test SQL Server DB", Form.Text)
@@ -103,25 +113,15 @@ Public Class FormMainTests
 
     <Fact>
     Public Sub WrongPasswordShowsLoginFailedAndCountsTheClientOut()
-        File.WriteAllLines(CommandFile, {"SELECT 1"})
         Form.txtPassword.Text = "wrong"
-        Form.txtInstances.Text = "1"
-        WatchBoxes("ERROR")
-        Form.cmdStart.PerformClick()
-        Assert.True(Pump(Function() Boxes.Count = 1 AndAlso Form.txtRunningInstances.Text = "0" AndAlso Not Form.timerSched.Enabled))
-        Assert.Contains("Login failed for user 'sa'.", Boxes.Values.Single())
+        Assert.Contains("Login failed for user 'sa'.", RunOneClientToItsError("SELECT 1"))
         Assert.Equal("False", Form.txtDBconn.Text)
         Assert.Equal("0", Form.txtDoneCommands.Text)
     End Sub
 
     <Fact>
     Public Sub AFailingCommandShowsItsErrorAndClosesTheConnection()
-        File.WriteAllLines(CommandFile, {"SELECT * FROM Missing"})
-        Form.txtInstances.Text = "1"
-        WatchBoxes("ERROR")
-        Form.cmdStart.PerformClick()
-        Assert.True(Pump(Function() Boxes.Count = 1 AndAlso Form.txtRunningInstances.Text = "0" AndAlso Not Form.timerSched.Enabled))
-        Assert.Contains("no such table: Missing", Boxes.Values.Single())
+        Assert.Contains("no such table: Missing", RunOneClientToItsError("SELECT * FROM Missing"))
         ' A closed connection went back to the pool, and clearing the pool ends it.
         SqlClient.SqlConnection.ClearAllPools()
         Assert.True(Pump(Function() Not IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpConnections().Any(Function(tcp) tcp.RemoteEndPoint.Port = Server.Port AndAlso tcp.State = TcpState.Established)))
