@@ -44,9 +44,9 @@ Friend Class Tester
 
             ' Increment running instances count
             myMutex.WaitOne()
-            ' The shared mutex keeps the read, add and write of this counter by different
-            ' instances from interleaving.
-            RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) + 1)
+            ' The window's thread, which also paints the box, runs each read, add and write of this
+            ' counter whole, so instances never interleave them.
+            RunningInstances.BeginInvoke(New MethodInvoker(Sub() RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) + 1)))
             System.Windows.Forms.Application.DoEvents()
             myMutex.ReleaseMutex()
 
@@ -66,10 +66,8 @@ Friend Class Tester
             ' failure goes to the Catch before DBconnection shows True.
             DBcnx.Close()
 
-            ' The status boxes are written under the shared mutex only, so clients never write one at once.
-            myMutex.WaitOne()
-            DBconnection.Text = "True"
-            myMutex.ReleaseMutex()
+            ' The status boxes are written on the window's thread, which also paints them.
+            DBconnection.BeginInvoke(New MethodInvoker(Sub() DBconnection.Text = "True"))
 
             ' Go!
             While CurrentCommand < CommandFileLen
@@ -87,7 +85,7 @@ Friend Class Tester
                 myMutex.WaitOne()
                 ' Command numbers start at 1: instance 3 with CurrentCommand 4 logs "…,3,5,<ms>".
                 Log(System.DateTime.Now.ToString() & "," & CStr(Instance) & "," & CStr(CurrentCommand + 1) & "," & CStr(Duration.TotalMilliseconds))
-                DoneCommands.Text = Convert.ToString(Convert.ToInt32(DoneCommands.Text) + 1)
+                DoneCommands.BeginInvoke(New MethodInvoker(Sub() DoneCommands.Text = Convert.ToString(Convert.ToInt32(DoneCommands.Text) + 1)))
                 System.Windows.Forms.Application.DoEvents()
                 myMutex.ReleaseMutex()
 
@@ -113,7 +111,7 @@ Friend Class Tester
             End If
             ' Decrement running instances count, under the same mutex as the increment
             myMutex.WaitOne()
-            RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) - 1)
+            RunningInstances.BeginInvoke(New MethodInvoker(Sub() RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) - 1)))
             myMutex.ReleaseMutex()
             System.Windows.Forms.Application.DoEvents()
         End Try
