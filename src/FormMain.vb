@@ -1,8 +1,8 @@
 Friend Class FormMain
     Inherits System.Windows.Forms.Form
 
-    Dim i As Integer
-    Dim x() As Tester
+    Dim NextInstance As Integer
+    Dim Testers() As Tester
 
     <STAThread()> Public Shared Sub Main()
         Application.Run(New FormMain())
@@ -21,9 +21,9 @@ Friend Class FormMain
         ' start test
         cmdStart.Enabled = False
         cmdStop.Enabled = True
-        i = 0
+        NextInstance = 0
         ' ReDim takes the upper bound, so an entry of 30 gives 31 slots, indices 0 to 30.
-        ReDim x(Convert.ToInt32(txtInstances.Text))
+        ReDim Testers(Convert.ToInt32(txtInstances.Text))
         timerSched.Interval = Convert.ToInt32(txtClientShift.Text)
         ' System.Timers.Timer first fires after one full interval, so the first tick comes 300 ms
         ' after Start with the default value.
@@ -38,20 +38,20 @@ Friend Class FormMain
         If Not timerSched.Enabled Then
             Exit Sub
         End If
-        x(i) = New Tester()
-        x(i).Instance = i
-        x(i).ConnectString = "Data Source=" & txtServer.Text & ";Initial Catalog=" & txtDatabase.Text & ";User ID=" & txtUserID.Text & ";Password=" & txtPassword.Text
-        x(i).WaitInterval = Convert.ToInt32(txtInterval.Text)
-        x(i).CommandFile = txtCommandFile.Text
-        x(i).LogFile = txtLogFile.Text
-        x(i).DBconnection = txtDBconn
-        x(i).RunningInstances = txtRunningInstances
-        x(i).DoneCommands = txtDoneCommands
-        x(i).Worker = New System.Threading.Thread(AddressOf x(i).StartTester)
-        x(i).Worker.Start()
-        i = i + 1
-        ' The last slot of x stays empty: "Client instances" clients are started, then the timer stops.
-        If i >= UBound(x) Then
+        Testers(NextInstance) = New Tester()
+        Testers(NextInstance).Instance = NextInstance
+        Testers(NextInstance).ConnectString = "Data Source=" & txtServer.Text & ";Initial Catalog=" & txtDatabase.Text & ";User ID=" & txtUserID.Text & ";Password=" & txtPassword.Text
+        Testers(NextInstance).WaitInterval = Convert.ToInt32(txtInterval.Text)
+        Testers(NextInstance).CommandFile = txtCommandFile.Text
+        Testers(NextInstance).LogFile = txtLogFile.Text
+        Testers(NextInstance).DBconnection = txtDBconn
+        Testers(NextInstance).RunningInstances = txtRunningInstances
+        Testers(NextInstance).DoneCommands = txtDoneCommands
+        Testers(NextInstance).Worker = New System.Threading.Thread(AddressOf Testers(NextInstance).StartTester)
+        Testers(NextInstance).Worker.Start()
+        NextInstance = NextInstance + 1
+        ' The last slot of Testers stays empty: "Client instances" clients are started, then the timer stops.
+        If NextInstance >= UBound(Testers) Then
             timerSched.Enabled = False
         End If
     End Sub
@@ -82,7 +82,7 @@ Friend Class FormMain
         ' aborted.
         timerSched.Enabled = False
         Dim v As Tester
-        For Each v In x
+        For Each v In Testers
             ' Slots not yet filled are still Nothing after ReDim and are skipped.
             If Not v Is Nothing AndAlso Not v.Worker Is Nothing Then
                 v.Worker.Abort()
