@@ -109,10 +109,8 @@ Friend Class Tester
             If IsNothing(DBcnx) = False Then
                 DBcnx.Close()
             End If
-            ' Decrement running instances count, under the same mutex as the increment
-            myMutex.WaitOne()
+            ' Decrement running instances count, on the window's thread like the increment
             RunningInstances.BeginInvoke(New MethodInvoker(Sub() RunningInstances.Text = Convert.ToString(Convert.ToInt32(RunningInstances.Text) - 1)))
-            myMutex.ReleaseMutex()
             System.Windows.Forms.Application.DoEvents()
         End Try
     End Sub
